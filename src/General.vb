@@ -21,7 +21,7 @@ Module General
     Public hlSafeNetdll As Integer
     Public hlRMSdll As Integer
 
-    Private Obj_RMSDKCore As New SentinelRMSCore.RMSDKCore
+    Private Obj_RMSDKCore As Object
 
     Public Declare Sub GetNativeSystemInfo Lib "kernel32" (ByRef lpSystemInfo As SYSTEM_INFO)
     Public Declare Function LoadLibrary Lib "kernel32" Alias "LoadLibraryA" (ByVal lpLibFileName As String) As Integer
