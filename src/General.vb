@@ -63,14 +63,14 @@ Module General
             Obj_RMSDKCore = New SentinelRMSCore.RMSDKCore
         End If
         Try
-            If Obj_RMSDKCore.VLSinitialize = 0 Then
+            If Obj_RMSDKCore.VLSinitialize = LS_SUCCESS Then
                 LSpointer.ip_addr = "10.0.0.160"
                 Status = Obj_RMSDKCore.VLSinitMachineID(LSpointer)
                 ' The machine ID must be initialised before it is filled. FieldLen from this call
                 ' is passed to the conversion.
                 Status = Obj_RMSDKCore.VLSgetMachineID(selector, LSpointer, FieldLen)
                 Status = Obj_RMSDKCore.VLSmachineIDToLockCodeEx(LSpointer, FieldLen, Infostring)
-                If Status = 0 Then
+                If Status = LS_SUCCESS Then
                     LockInfo = Convert.ToString(Infostring)
                 End If
             End If
