@@ -56,7 +56,7 @@ Module General
 
         Dim FieldLen As UInt32
         Dim Infostring As New Text.StringBuilder(50)
-        Dim LSpointer As New Structs.VLSmachineID
+        Dim MachineID As New Structs.VLSmachineID
         Dim LockInfo As Object = ""
 
         If Obj_RMSDKCore Is Nothing Then
@@ -64,12 +64,12 @@ Module General
         End If
         Try
             If Obj_RMSDKCore.VLSinitialize = LS_SUCCESS Then
-                LSpointer.ip_addr = "10.0.0.160"
-                Status = Obj_RMSDKCore.VLSinitMachineID(LSpointer)
+                MachineID.ip_addr = "10.0.0.160"
+                Status = Obj_RMSDKCore.VLSinitMachineID(MachineID)
                 ' The machine ID must be initialised before it is filled. FieldLen from this call
                 ' is passed to the conversion.
-                Status = Obj_RMSDKCore.VLSgetMachineID(selector, LSpointer, FieldLen)
-                Status = Obj_RMSDKCore.VLSmachineIDToLockCodeEx(LSpointer, FieldLen, Infostring)
+                Status = Obj_RMSDKCore.VLSgetMachineID(selector, MachineID, FieldLen)
+                Status = Obj_RMSDKCore.VLSmachineIDToLockCodeEx(MachineID, FieldLen, Infostring)
                 If Status = LS_SUCCESS Then
                     LockInfo = Convert.ToString(Infostring)
                 End If
