@@ -33,7 +33,7 @@ Module General
         Dim lpMinimumApplicationAddress As Integer
         Dim lpMaximumApplicationAddress As Integer
         Dim dwActiveProcessorMask As Integer
-        Dim dwNumberOrfProcessors As Integer
+        Dim dwNumberOfProcessors As Integer
         Dim dwProcessorType As Integer
         Dim dwAllocationGranularity As Integer
         Dim dwReserved As Integer
