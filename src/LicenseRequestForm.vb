@@ -62,7 +62,6 @@ Friend Class LicenseRequestForm
                 lblErr1.Text = "Click on one of the above to copy locking code."
             End If
 
-            sUSB = ""
             sUSB = LockingInfo(VLS_LOCK_PORTABLE_SERV)
 
             If sUSB = "" Then
